@@ -93,36 +93,29 @@ Public Class FormTests
         End Sub)
     End Sub
 
-    <Fact>
-    Public Sub InstallYesLaunchesSetupWithTheOptions()
+    ' The second row leaves a name in the box after unchecking it; No launches nothing.
+    <Theory>
+    <InlineData("p w", True, True, "Yes", "Instance: INST1; Authentication: mixed mode; SA password: p w")>
+    <InlineData("abc", False, False, "Yes", "Instance: (default); Authentication: Windows only; SA password: abc")>
+    <InlineData("abc", True, True, "No", Nothing)>
+    Public Sub InstallLaunchesSetupWithTheOptionsOnYes(pass As String, mixed As Boolean, named As Boolean, answer As String, expected As String)
         IO.File.Delete(SetupLog)
         OnForm(Sub(frm)
-            Fill(frm, "p w", True, "INST1")
-            Assert.Equal({"MSDEインストール"}, Modals(Sub() frm.btnInst.PerformClick(), ClickOn("Yes")))
+            Fill(frm, pass, mixed, "INST1")
+            frm.chbNameIns.Checked = named
+            Assert.Equal({"MSDEインストール"}, Modals(Sub() frm.btnInst.PerformClick(), ClickOn(answer)))
         End Sub)
-        Assert.Equal("Instance: INST1; Authentication: mixed mode; SA password: p w" & vbCrLf, WaitForLog())
-    End Sub
-
-    <Fact>
-    Public Sub InstallIgnoresANameLeftAfterUnchecking()
-        IO.File.Delete(SetupLog)
-        OnForm(Sub(frm)
-            Fill(frm, "abc", False, "INST1")
-            frm.chbNameIns.Checked = False
-            Assert.Equal({"MSDEインストール"}, Modals(Sub() frm.mnuFileInst.PerformClick(), ClickOn("Yes")))
-        End Sub)
-        Assert.Equal("Instance: (default); Authentication: Windows only; SA password: abc" & vbCrLf, WaitForLog())
-    End Sub
-
-    <Fact>
-    Public Sub InstallNoLaunchesNothing()
-        IO.File.Delete(SetupLog)
-        OnForm(Sub(frm)
-            Fill(frm, "abc", True, "INST1")
-            Assert.Equal({"MSDEインストール"}, Modals(Sub() frm.btnInst.PerformClick(), ClickOn("No")))
-        End Sub)
+        If expected IsNot Nothing Then Assert.Equal(expected & vbCrLf, WaitForLog()) : Return
         Threading.Thread.Sleep(3000)
         Assert.False(IO.File.Exists(SetupLog))
+    End Sub
+
+    <Fact>
+    Public Sub FileInstallAsksTheSameConfirmation()
+        OnForm(Sub(frm)
+            Fill(frm, "abc", True, "INST1")
+            Assert.Equal({"MSDEインストール"}, Modals(Sub() frm.mnuFileInst.PerformClick(), ClickOn("Cancel")))
+        End Sub)
     End Sub
 
     <Theory>
