@@ -8,6 +8,12 @@ Public Class FormTests
         IO.Path.Combine("tests", "MSDEInstall.Tests"), IO.Path.Combine("stubs", "setup")), "SETUP.EXE")
     Private Shared ReadOnly SetupLog As String = IO.Path.Combine(IO.Path.GetDirectoryName(SetupExe), "setup.log")
 
+    ' Each frmMain's file dialog loads Mono's saved dialog state; the dialog hangs when the folder it
+    ' last showed has since been deleted (an earlier clone's test folder), so the tests start without it.
+    Shared Sub New()
+        IO.File.Delete(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".mono", "mwf_config"))
+    End Sub
+
     Private Shared Sub OnStaThread(body As Action)
         Dim failure As Exception = Nothing
         Dim t As New Threading.Thread(Sub()
