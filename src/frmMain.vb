@@ -21,6 +21,7 @@ Public Class frmMain
         Dim frm As New frmAbout
 
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub mnuFileExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFileExit.Click
@@ -144,7 +145,11 @@ Public Class frmMain
 
         ' No and Cancel both skip the launch; Shell starts setup without waiting for it to finish.
         If MsgRet = MsgBoxResult.Yes Then
-            Ret = Shell(vComm, AppWinStyle.NormalFocus)
+            Try
+                Ret = Shell(vComm, AppWinStyle.NormalFocus)
+            Catch ex As System.IO.FileNotFoundException
+                MsgBox("SETUP.EXEが見つかりません", MsgBoxStyle.Critical, "MSDEインストーラ")
+            End Try
         End If
 
     End Sub

@@ -116,6 +116,16 @@ Public Class FormTests
         Assert.False(IO.File.Exists(SetupLog))
     End Sub
 
+    ' A setup path that names no file gets an error box on Yes instead of ending the program.
+    <Fact>
+    Public Sub InstallWithAMissingSetupShowsAnError()
+        OnForm(Sub(frm)
+            Fill(frm, "abc", True, "INST1")
+            frm.txbFile.Text = SetupExe & ".missing"
+            Assert.Equal({"MSDEインストール", "MSDEインストーラ"}, Modals(Sub() frm.btnInst.PerformClick(), ClickOn("Yes"), ClickOn("OK")))
+        End Sub)
+    End Sub
+
     <Fact>
     Public Sub FileInstallAsksTheSameConfirmation()
         OnForm(Sub(frm)
