@@ -79,14 +79,11 @@ Public Class frmMain
 
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
         'ファイルを参照する
-        Dim vFileName As String
-
         dlgOpen.Filter = "実行ファイル(*.EXE)|*.EXE"
         dlgOpen.InitialDirectory = "C:\MSDERelA"
         ' Only OK copies the chosen path; cancelling keeps whatever is already in txbFile.
         If dlgOpen.ShowDialog() = DialogResult.OK Then
-            vFileName = dlgOpen.FileName
-            txbFile.Text = vFileName
+            txbFile.Text = dlgOpen.FileName
         End If
     End Sub
 
@@ -95,7 +92,6 @@ Public Class frmMain
     ''' built or launched.
     ''' </summary>
     Private Sub btnInst_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInst.Click
-        Dim Ret As Integer
         Dim MsgRet As MsgBoxResult
         Dim vComm, vPath, vPass, vSecu, vIName As String
 
@@ -146,7 +142,7 @@ Public Class frmMain
         ' No and Cancel both skip the launch; Shell starts setup without waiting for it to finish.
         If MsgRet = MsgBoxResult.Yes Then
             Try
-                Ret = Shell(vComm, AppWinStyle.NormalFocus)
+                Shell(vComm, AppWinStyle.NormalFocus)
             Catch ex As System.IO.FileNotFoundException
                 MsgBox("SETUP.EXEが見つかりません", MsgBoxStyle.Critical, "MSDEインストーラ")
             End Try
